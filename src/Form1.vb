@@ -18,9 +18,9 @@ Public Class Form1
         UltraCalendarInfo1.DataBindingsForTasks.DataMember = "Tasks"
 
         ' The sample dates count from DateTime.Now and end at most 62 days later (Allocate Teams:
-        ' 2 + 60), so they fall inside this range only while the clock is inside it.
-        UltraCalendarInfo1.MinDate = New Date(2012, 1, 1)
-        UltraCalendarInfo1.MaxDate = New Date(2015, 1, 1)
+        ' 2 + 60).
+        UltraCalendarInfo1.MinDate = New Date(DateTime.Now.Year, 1, 1)
+        UltraCalendarInfo1.MaxDate = New Date(DateTime.Now.Year + 3, 1, 1)
 
         'Set UCI properties to respective data columns
         UltraCalendarInfo1.DataBindingsForTasks.NameMember = "TaskName"
@@ -29,6 +29,7 @@ Public Class Form1
         UltraCalendarInfo1.DataBindingsForTasks.IdMember = "TaskID"
         UltraCalendarInfo1.DataBindingsForTasks.ParentTaskIdMember = "ParentTaskID"
         UltraCalendarInfo1.DataBindingsForTasks.ConstraintMember = "Constraint"
+        UltraCalendarInfo1.DataBindingsForTasks.PercentCompleteMember = "TaskPercentComplete"
 
         'Set calendar info to IGGV
         UltraGanttView1.CalendarInfo = UltraCalendarInfo1

@@ -34,7 +34,23 @@ Public Class Form1Tests
             Dim row As DataRow = CType(calendar.DataBindingsForTasks.DataSource, DataSet).Tables("Tasks").Rows(2)
             Assert.Equal(row("TaskStartTime"), roots(0).Tasks(1).StartDateTime)
             Assert.Equal(row("TaskDuration"), roots(0).Tasks(1).Duration)
+            Assert.All(AllTasks(calendar), Sub(t) Assert.InRange(t.StartDateTime, calendar.MinDate, t.EndDateTime))
+            Assert.All(AllTasks(calendar), Sub(t) Assert.InRange(t.EndDateTime, t.StartDateTime, calendar.MaxDate))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PercentCompleteComesFromCodeAndData()
+        Using form As New Form1
+            ' Planning, Prepare Budget, Allocate Teams, Implementation, Installations, Execution,
+            ' Testing, TestPhase1, TestPhase2
+            Dim percents = AllTasks(ShownGantt(form).CalendarInfo).Select(Function(t) t.PercentComplete)
+            Assert.Equal({0, 100, 50, 0, 60, 0, 0, 20, 0}, percents)
+        End Using
+    End Sub
+
+    Private Shared Function AllTasks(calendar As UltraCalendarInfo) As IEnumerable(Of Task)
+        Return calendar.Tasks.SelectMany(Function(root) root.Tasks.Prepend(root))
+    End Function
 
 End Class
