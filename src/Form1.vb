@@ -39,9 +39,9 @@ Public Class Form1
         ' Tasks is filled only by the bindings above, so this line must come after them. It throws
         ' if the first root task has fewer than two subtasks.
         childTask.PercentComplete = 50
-        Dim myBitmap As Bitmap = New Bitmap(1000, 50)
-        Dim gr_dest As Graphics = Graphics.FromImage(myBitmap)
-        gr_dest.FillRectangle(New SolidBrush(Color.Red), New Rectangle(0, 0, 1000, 50))
+        Using myBitmap As Bitmap = New Bitmap(1000, 50), gr_dest As Graphics = Graphics.FromImage(myBitmap), redBrush As New SolidBrush(Color.Red)
+            gr_dest.FillRectangle(redBrush, New Rectangle(0, 0, 1000, 50))
+        End Using
 
     End Sub
 
