@@ -48,7 +48,7 @@ Public Class Form1
 
     Private Function GetSampleData() As DataSet
 
-        Dim initCreation As Guid
+        Dim planning As Guid
         Dim implementation As Guid
         Dim testing As Guid
 
@@ -65,12 +65,12 @@ Public Class Form1
         dt.Columns.Add("TaskPercentComplete")
 
         'Data
-        initCreation = Guid.NewGuid
+        planning = Guid.NewGuid
         ' Values follow column order. A Nothing ParentTaskID makes the row a root task, and each
         ' parent is added before its subtasks.
-        dt.Rows.Add(initCreation, "Planning", DateTime.Now, TimeSpan.FromDays(5), Nothing, 6, Nothing)
-        dt.Rows.Add(Guid.NewGuid, "Prepare Budget", DateTime.Now, TimeSpan.FromDays(2), initCreation, 6, 100)
-        dt.Rows.Add(Guid.NewGuid, "Allocate Teams", DateTime.Now.AddDays(2), TimeSpan.FromDays(60), initCreation, 6, Nothing)
+        dt.Rows.Add(planning, "Planning", DateTime.Now, TimeSpan.FromDays(5), Nothing, 6, Nothing)
+        dt.Rows.Add(Guid.NewGuid, "Prepare Budget", DateTime.Now, TimeSpan.FromDays(2), planning, 6, 100)
+        dt.Rows.Add(Guid.NewGuid, "Allocate Teams", DateTime.Now.AddDays(2), TimeSpan.FromDays(60), planning, 6, Nothing)
 
         implementation = Guid.NewGuid
         dt.Rows.Add(implementation, "Implementation", DateTime.Now.AddDays(6), TimeSpan.FromDays(16), Nothing, 6, Nothing)
