@@ -74,8 +74,7 @@ Public Class Form1
 
         implementation = Guid.NewGuid
         dt.Rows.Add(implementation, "Implementation", DateTime.Now.AddDays(6), TimeSpan.FromDays(16), Nothing, 6, Nothing)
-        Dim installations As Guid = Guid.NewGuid
-        dt.Rows.Add(installations, "Installations", DateTime.Now.AddDays(6), TimeSpan.FromDays(2), implementation, 6, 60)
+        dt.Rows.Add(Guid.NewGuid, "Installations", DateTime.Now.AddDays(6), TimeSpan.FromDays(2), implementation, 6, 60)
         dt.Rows.Add(Guid.NewGuid, "Execution", DateTime.Now.AddDays(8), TimeSpan.FromDays(13), implementation, 6, Nothing)
         testing = Guid.NewGuid
         dt.Rows.Add(testing, "Testing", DateTime.Now.AddDays(23), TimeSpan.FromDays(20), Nothing, 6, Nothing)
